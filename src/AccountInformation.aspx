@@ -1,5 +1,5 @@
 <%@ Page Language="VB"
-    EnableViewStateMac="true" AutoEventWireup="false" ViewStateEncryptionMode="Always" CodeFile="accountinformation.aspx.vb" Inherits="admin_passwordresetportal_privilegedaccounts_accountinformation" %>
+    EnableViewStateMac="true" AutoEventWireup="false" ViewStateEncryptionMode="Always" CodeBehind="AccountInformation.aspx.vb" Inherits="admin_passwordresetportal_privilegedaccounts_accountinformation" %>
 
 <!DOCTYPE html>
 

@@ -1,4 +1,4 @@
-Partial Class admin_passwordresetportal_privilegedaccounts_accountinformation
+Partial Public Class admin_passwordresetportal_privilegedaccounts_accountinformation
     Inherits System.Web.UI.Page
 
     ''' <summary>
