@@ -31,6 +31,15 @@ Public Class PageTests
     End Sub
 
     <Fact>
+    Public Sub StylesheetIconAndScriptsLoad()
+        Dim addresses = Regex.Matches(GetPage(), "(?:href|src)=""(/?(?:App_Themes|images|App_JScript)/[^""]+)""")
+        Assert.Equal(4, addresses.Count)
+        For Each address As Match In addresses
+            Assert.Equal(HttpStatusCode.OK, client.GetAsync(New Uri(page, address.Groups(1).Value)).Result.StatusCode)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub CloseTakesOnlyThePagesOwnViewState()
         Dim html = GetPage()
         Dim viewState = Field(html, "__VIEWSTATE")
